@@ -52,7 +52,7 @@ Public Class Form1
                 glbStorageFolder = My.Application.Info.DirectoryPath
                 blnTest = True
             Else
-                glbStorageFolder = "c:\ProgramData\SimpleGame2"
+                glbStorageFolder = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\SimpleGame2"
                 ' exists
                 If Directory.Exists(glbStorageFolder) = False Then
                     ' create

@@ -60,12 +60,10 @@ Public Class frmConfiguration
                         If strPictures(intLoop) = "" Then
                             Exit For
                         Else
-                            Dim strY() As String
                             ' Only the last path segment is shown, e.g. "C:\Pics\cat.jpg" shows as
                             ' "cat.jpg". Delete rebuilds the path from this name and the Pictures
                             ' folder.
-                            strY = Split(strPictures(intLoop), "\")
-                            dgv1.Rows.Add(strY(strY.Length - 1))
+                            dgv1.Rows.Add(IO.Path.GetFileName(strPictures(intLoop)))
                         End If
                     Next
 
@@ -124,6 +122,7 @@ Public Class frmConfiguration
                     Else
                         blnLogResults = False
                     End If
+                    chkLogResults.Checked = blnLogResults
                     clrX = Nothing
                 End If
 
@@ -184,10 +183,10 @@ Public Class frmConfiguration
             MsgBox("File storage folder must exist. Folder " & txtStorageFolder.Text & " does not exist")
             Return
         Else
-            ' The write probe creates test.txt inside the Data subfolder, so that subfolder must
-            ' already exist for the probe to succeed.
+            ' The write probe creates test.txt at the folder root, so a new folder passes before
+            ' its Data and Pictures subfolders are created below.
             Try
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\Data\test.txt", False)
+                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
                 reader.Close()
 
             Catch ex As Exception
@@ -266,7 +265,6 @@ Public Class frmConfiguration
     End Sub
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         Try
-            Dim strY() As String
             Dim strFile As String = ""
             ofd1.Filter = "Pictures (.jpg)|*.jpg"
             ofd1.FileName = ""
@@ -274,8 +272,7 @@ Public Class frmConfiguration
             Dim R As DialogResult = ofd1.ShowDialog
 
             If R = DialogResult.OK Then
-                strY = Split(ofd1.FileName, "\")
-                strFile = strY(strY.Length - 1)
+                strFile = IO.Path.GetFileName(ofd1.FileName)
                 ' Duplicates are judged by file name only. A file with the same name from another
                 ' folder is refused.
                 If System.IO.File.Exists(glbStorageFolder & "\Pictures\" & strFile) Then
