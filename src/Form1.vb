@@ -678,6 +678,9 @@ Public Class Form1
                 ' File formatting error - delete file
                 MsgBox("Setup Screen File invalid format - file deleted")
                 File.Delete(glbStorageFolder & "\Data\SAG2_Setup.txt")
+                ' Without the file the designer controls are mapped as when there is none.
+                Update_Default_Settings()
+                Return
             Else
 
                 If cSplit(9) = "Y" Then

@@ -10,44 +10,82 @@ Friend Module Ui
 
     Friend Const Product As String = "SimpleGame2"
 
-    ''' <summary>
-    ''' Clears the program's settings, stores a registration key of today and, when given, a
-    ''' storage folder, as a later run finds them.
-    ''' </summary>
-    Friend Sub StoreSettings(Optional folder As String = Nothing)
+    Friend Sub ClearSettings()
         Try
             DeleteSetting(Product)
         Catch ex As ArgumentException
         End Try
-        SaveSetting(Product, "Rego", "RegoKey", Calculate_Registration_Key())
-        If folder IsNot Nothing Then SaveSetting(Product, "Config", "Folder", folder)
     End Sub
 
-    ''' <summary>A new, empty, writable storage folder holding Data and Pictures.</summary>
+    ''' <summary>
+    ''' Clears the program's settings and stores a registration key of today and the storage
+    ''' folder, as a later run finds them.
+    ''' </summary>
+    Friend Sub StoreSettings(folder As String)
+        ClearSettings()
+        SaveSetting(Product, "Rego", "RegoKey", Calculate_Registration_Key())
+        SaveSetting(Product, "Config", "Folder", folder)
+    End Sub
+
+    ''' <summary>A new storage folder holding the Data and Pictures that the program ships.</summary>
     Friend Function NewStorageFolder() As String
-        Dim folder As String = Path.Combine(Path.GetTempPath(), "sg2-" & Guid.NewGuid().ToString("N"))
-        Directory.CreateDirectory(Path.Combine(folder, "Data"))
-        Directory.CreateDirectory(Path.Combine(folder, "Pictures"))
+        Dim folder As String = NewFolder()
+        For Each name As String In {"Data", "Pictures"}
+            Directory.CreateDirectory(Path.Combine(folder, name))
+            For Each file As String In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name))
+                IO.File.Copy(file, Path.Combine(folder, name, Path.GetFileName(file)))
+            Next
+        Next
         Return folder
+    End Function
+
+    Friend Function NewFolder() As String
+        Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sg2-" & Guid.NewGuid().ToString("N"))).FullName
+    End Function
+
+    ''' <summary>Form1 started, as a later run starts it, on the given storage folder.</summary>
+    Friend Function Started(folder As String) As Form1
+        StoreSettings(folder)
+        Dim frm As New Form1()
+        frm.Show()
+        Return frm
+    End Function
+
+    Friend Function SetupLine(folder As String) As String
+        Return File.ReadAllText(Path.Combine(folder, "Data", "SAG2_Setup.txt"))
     End Function
 
     ''' <summary>
     ''' Runs act while a timer answers each modal dialog that opens, in turn, with the next of
-    ''' answers. Returns the text each answered dialog showed.
+    ''' answers. An answer runs from the dialog's message loop, so it may open dialogs of its own.
+    ''' Returns the text each answered dialog showed.
     ''' </summary>
     Friend Function Answering(act As Action, ParamArray answers() As Action(Of Form)) As List(Of String)
         Dim shown As New List(Of String)
         Dim pending As New Queue(Of Action(Of Form))(answers)
         Dim done As New HashSet(Of Form)
+        Dim failure As Exception = Nothing
         Dim tmr As New Timer With {.Interval = 100}
         AddHandler tmr.Tick,
             Sub()
                 Dim dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(
                     Function(f) f.Modal AndAlso f.Visible AndAlso Not done.Contains(f))
-                If dialog Is Nothing OrElse pending.Count = 0 Then Return
+                If dialog Is Nothing Then Return
                 done.Add(dialog)
+                ' A dialog object can be shown again once it has closed, as a file dialog is.
+                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then done.Remove(dialog)
                 shown.Add(TextOf(dialog))
-                pending.Dequeue()(dialog)
+                ' A dialog that no answer was given for is cancelled, and fails the test below.
+                Dim answer As Action(Of Form) = If(pending.Count = 0, Press(DialogResult.Cancel), pending.Dequeue())
+                dialog.BeginInvoke(New Action(
+                    Sub()
+                        Try
+                            answer(dialog)
+                        Catch ex As Exception
+                            If failure Is Nothing Then failure = ex
+                            dialog.DialogResult = DialogResult.Cancel
+                        End Try
+                    End Sub))
             End Sub
         tmr.Start()
         Try
@@ -55,7 +93,9 @@ Friend Module Ui
         Finally
             tmr.Dispose()
         End Try
+        If failure IsNot Nothing Then Throw New Exception("An answer failed", failure)
         Assert.Empty(pending)
+        Assert.Equal(answers.Length, shown.Count)
         Return shown
     End Function
 
@@ -70,5 +110,39 @@ Friend Module Ui
     End Function
 
     Friend ReadOnly Ok As Action(Of Form) = Press(DialogResult.OK)
+
+    Friend Sub ClickButton(dialog As Form, text As String)
+        dialog.Controls.OfType(Of Button)().First(Function(b) b.Text = text).PerformClick()
+    End Sub
+
+    ''' <summary>Picks the colour in the colour dialog and presses OK.</summary>
+    Friend Function ChooseColor(clr As Color) As Action(Of Form)
+        Return Sub(f)
+                   Dim owner As ColorDialog = f.GetType().GetField("owner", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                   owner.Color = clr
+                   ClickButton(f, "OK")
+               End Sub
+    End Function
+
+    ''' <summary>Types the file's path into the open dialog and presses Open.</summary>
+    Friend Function OpenFile(file As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
+                   ClickButton(f, "Open")
+               End Sub
+    End Function
+
+    ''' <summary>Types the text into the input box and presses OK.</summary>
+    Friend Function Type(text As String) As Action(Of Form)
+        Return Sub(f)
+                   f.Controls.OfType(Of TextBox)().First().Text = text
+                   ClickButton(f, "OK")
+               End Sub
+    End Function
+
+    ''' <summary>Does the work in the configuration dialog that opens.</summary>
+    Friend Function InConfiguration(work As Action(Of frmConfiguration)) As Action(Of Form)
+        Return Sub(f) work(DirectCast(f, frmConfiguration))
+    End Function
 
 End Module
