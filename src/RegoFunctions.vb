@@ -352,7 +352,27 @@ Module RegoFunctions
         Return Mid(passRegKey, 7, 2) & Mid(passRegKey, 11, 2) & Mid(passRegKey, 3, 2)
     End Function
 
+    ''' <summary>
+    ''' Returns when the stored access key fits the displayed key, or when the key's date lies no
+    ''' more than PassNoOfDays days back. Otherwise frmRegistration asks for the registration number:
+    ''' a matching one is saved, and anything else ends the program.
+    ''' </summary>
     Public Sub Check_Registration_Required(passRegKey As String, PassAccessCode As String, PassNoOfDays As Integer)
+        Dim strDisplayKey As String = Convert_Registration_Key_For_Display(passRegKey)
+        Dim strAccessKey As String
+
+        If PassAccessCode <> "" AndAlso PassAccessCode = Calculate_Registration_Access_Key(strDisplayKey) Then Return
+
+        Dim dteRegistered As Date = Date.ParseExact(Extract_Date_from_Reg_Key(passRegKey), "yyMMdd", Globalization.CultureInfo.InvariantCulture)
+        If Today.Subtract(dteRegistered).Days <= PassNoOfDays Then Return
+
+        Dim frmRego As New frmRegistration(strDisplayKey)
+        strAccessKey = frmRego.ShowDialog()
+        If strAccessKey = "" Or strAccessKey = "0" Then
+            MsgBox("The trial period has ended. The program will now close.")
+            End
+        End If
+        Save_Settings_Access_Key(strAccessKey)
     End Sub
 
     ''' <summary>

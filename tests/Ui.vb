@@ -43,11 +43,14 @@ Friend Module Ui
         Return Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sg2-" & Guid.NewGuid().ToString("N"))).FullName
     End Function
 
-    ''' <summary>Form1 started, as a later run starts it, on the given storage folder.</summary>
+    ''' <summary>
+    ''' Form1 started, as a later run within the trial starts it, on the given storage folder, with
+    ''' no dialog on the way.
+    ''' </summary>
     Friend Function Started(folder As String) As Form1
         StoreSettings(folder)
         Dim frm As New Form1()
-        frm.Show()
+        Assert.Empty(Answering(AddressOf frm.Show))
         Return frm
     End Function
 
