@@ -16,10 +16,10 @@ Public Class frmResults
 
         With Me
             Try
-                If File.Exists(glbStorageFolder & "\SAG2_results.txt") = True Then
+                If File.Exists(glbStorageFolder & "\Data\SAG2_Results.txt") = True Then
 
                     Dim fileReader As System.IO.StreamReader
-                    fileReader = New StreamReader(glbStorageFolder & "\SAG2_Results.txt")
+                    fileReader = New StreamReader(glbStorageFolder & "\Data\SAG2_Results.txt")
                     Dim inputLine As String = "X"
                     inputLine = fileReader.ReadLine
                     While inputLine IsNot Nothing
@@ -34,7 +34,7 @@ Public Class frmResults
                             ' already added stay in the grid.
                             MsgBox("Results File invalid format - file deleted")
                             fileReader.Close()
-                            File.Delete(glbStorageFolder & "\SAG2_Results.txt")
+                            File.Delete(glbStorageFolder & "\Data\SAG2_Results.txt")
                             ' Ending the loop here keeps ReadLine off the closed reader.
                             inputLine = Nothing
                         Else
