@@ -70,7 +70,7 @@ Module RegoFunctions
     Public Sub CreateShortcutWithDefaultFolder()
 
         Dim strFolder As String
-        strFolder = My.Application.Info.DirectoryPath
+        strFolder = IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly().Location)
         ' The exe and icon names must match the files in the program folder, which is also the
         ' shortcut's working folder.
         CreateShortcut("SimpleGame2", strFolder & "\SimpleGame2.exe", strFolder, "SimpleGame2.ico")
