@@ -678,7 +678,7 @@ Public Class Form1
                 ' File formatting error - delete file
                 MsgBox("Setup Screen File invalid format - file deleted")
                 File.Delete(glbStorageFolder & "\Data\SAG2_Setup.txt")
-                ' Without the file the designer controls are mapped as when there is none.
+                ' With the file gone, the controls are mapped as when there is no file.
                 Update_Default_Settings()
                 Return
             Else
