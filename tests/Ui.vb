@@ -75,8 +75,6 @@ Friend Module Ui
                     Function(f) f.Modal AndAlso f.Visible AndAlso Not done.Contains(f))
                 If dialog Is Nothing Then Return
                 done.Add(dialog)
-                ' A dialog object can be shown again once it has closed, as a file dialog is.
-                AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then done.Remove(dialog)
                 shown.Add(TextOf(dialog))
                 ' A dialog that no answer was given for is cancelled, and fails the test below.
                 Dim answer As Action(Of Form) = If(pending.Count = 0, Press(DialogResult.Cancel), pending.Dequeue())
@@ -88,6 +86,9 @@ Friend Module Ui
                             If failure Is Nothing Then failure = ex
                             dialog.DialogResult = DialogResult.Cancel
                         End Try
+                        ' A dialog object can be shown again once it has closed, as a file dialog
+                        ' is: the close comes after its answer.
+                        AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then done.Remove(dialog)
                     End Sub))
             End Sub
         tmr.Start()
@@ -127,9 +128,18 @@ Friend Module Ui
                End Sub
     End Function
 
-    ''' <summary>Types the file's path into the open dialog and presses Open.</summary>
+    ''' <summary>
+    ''' Types the file's path into the open dialog and presses Open. The dialog first gets half a
+    ''' second to draw its pictures' thumbnails: Mono's file dialog can hang when Open is pressed
+    ''' while it is still making them.
+    ''' </summary>
     Friend Function OpenFile(file As String) As Action(Of Form)
         Return Sub(f)
+                   Dim ready As Date = Now.AddMilliseconds(500)
+                   Do While Now < ready
+                       Application.DoEvents()
+                       Threading.Thread.Sleep(20)
+                   Loop
                    f.Controls.OfType(Of ComboBox)().ElementAt(1).Text = file
                    ClickButton(f, "Open")
                End Sub
