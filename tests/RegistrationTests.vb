@@ -7,15 +7,8 @@ Public Class RegistrationTests
     <Fact>
     Public Sub AfterTheTrialTheDialogShowsTheKeyAndExitEndsTheProgram()
         Dim key As String = KeyDaysBack(31)
-        Dim info As New ProcessStartInfo("mono", """" & GetType(Child).Assembly.Location & """ " & key) With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        info.EnvironmentVariables("HOME") = NewFolder()
-        Using child As Process = Process.Start(info)
-            Dim output As String = child.StandardOutput.ReadToEnd()
-            Assert.True(child.WaitForExit(60000))
-            Assert.Equal({Convert_Registration_Key_For_Display(key), "The trial period has ended. The program will now close."},
-                         output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.TrimEnd()))
-        End Using
+        Assert.Equal({Convert_Registration_Key_For_Display(key), "The trial period has ended. The program will now close."},
+                     RunWithMono($"""{GetType(Child).Assembly.Location}"" {key}", NewFolder()))
     End Sub
 
     <Fact>

@@ -47,16 +47,8 @@ Public Class ShortcutTests
         Dim home As String = NewFolder()
         Directory.CreateDirectory(Path.Combine(home, "Desktop"))
         Dim installUtil As String = Path.Combine(Runtime.InteropServices.RuntimeEnvironment.GetRuntimeDirectory(), "installutil.exe")
-        Dim info As New ProcessStartInfo("mono", $"""{installUtil}"" SimpleGame2.exe") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True,
-            .WorkingDirectory = Path.GetDirectoryName(GetType(Form1).Assembly.Location)}
-        info.EnvironmentVariables("HOME") = home
         ' Without a display the message fails, quietly, after the shortcut is written.
-        info.EnvironmentVariables.Remove("DISPLAY")
-        Using host As Process = Process.Start(info)
-            host.StandardOutput.ReadToEnd()
-            Assert.True(host.WaitForExit(60000))
-        End Using
+        RunWithMono($"""{installUtil}"" SimpleGame2.exe", home, Path.GetDirectoryName(GetType(Form1).Assembly.Location), withDisplay:=False)
         Assert.Equal(ToTheProgram(), File.ReadAllLines(Path.Combine(home, "Desktop", "SimpleGame2.lnk")))
     End Sub
 

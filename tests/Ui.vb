@@ -59,6 +59,22 @@ Friend Module Ui
     End Function
 
     ''' <summary>
+    ''' Runs an assembly with mono in a process of its own, under its own HOME, and returns the
+    ''' lines it wrote once it has ended.
+    ''' </summary>
+    Friend Function RunWithMono(arguments As String, home As String, Optional folder As String = "", Optional withDisplay As Boolean = True) As String()
+        Dim info As New ProcessStartInfo("mono", arguments) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .WorkingDirectory = folder}
+        info.EnvironmentVariables("HOME") = home
+        If Not withDisplay Then info.EnvironmentVariables.Remove("DISPLAY")
+        Using child As Process = Process.Start(info)
+            Dim output As String = child.StandardOutput.ReadToEnd()
+            Assert.True(child.WaitForExit(60000))
+            Return output.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Select(Function(l) l.TrimEnd()).ToArray()
+        End Using
+    End Function
+
+    ''' <summary>
     ''' Runs act while a timer answers each modal dialog that opens, in turn, with the next of
     ''' answers. An answer runs from the dialog's message loop, so it may open dialogs of its own.
     ''' Returns the text each answered dialog showed.
