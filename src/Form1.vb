@@ -445,8 +445,8 @@ Public Class Form1
                             intButtonsClicked = intButtonsClicked + 1
                             intTotalButtonsClicked += 1
                             ' Unlike colour mode, the numbered game ends when clicks across all
-                            ' rounds reach the number of grid squares.
-                            If intTotalButtonsClicked >= intTotalButtons Then
+                            ' rounds reach the number of coloured tiles placed.
+                            If intTotalButtonsClicked >= intColorSquares Then
                                 ' Finished
                                 tmrTooLong.Enabled = False
                                 tmeStop = Now

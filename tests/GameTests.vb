@@ -26,27 +26,27 @@ Public Class GameTests
 
     <Fact>
     Public Sub NumbersGameTakesOnlyTheNextNumberOfTheCurrentColourToTheEnd()
-        Using frm As Form1 = Started(Setup(2, 5, "N", 9, "N"))
+        Using frm As Form1 = Started(Setup(2, 5, "N", 7, "N"))
             frm.btnStart.PerformClick()
             Tile(frm, frm.btnc2, "1").PerformClick()
             Tile(frm, frm.btnc1, "2").PerformClick()
-            Assert.Equal(9, Tiles(frm).Count)
+            Assert.Equal(7, Tiles(frm).Count)
             Assert.Equal(0, frm.vpb1.Value)
 
             Tile(frm, frm.btnc1, "1").PerformClick()
-            Assert.Equal(8, Tiles(frm).Count)
+            Assert.Equal(6, Tiles(frm).Count)
             Assert.Equal({1, 0}, {frm.vpb1.Value, frm.vpb2.Value})
 
             Dim shown As List(Of String) = Answering(
                 Sub()
-                    For n As Integer = 1 To 5
+                    For n As Integer = 1 To 4
                         If n > 1 Then Tile(frm, frm.btnc1, n).PerformClick()
-                        If n < 5 Then Tile(frm, frm.btnc2, n).PerformClick()
+                        If n < 4 Then Tile(frm, frm.btnc2, n).PerformClick()
                     Next
                 End Sub, Ok)
             Assert.StartsWith(Congratulations, shown(0))
             Assert.Empty(Tiles(frm))
-            Assert.Equal({5, 4}, {frm.vpb1.Value, frm.vpb2.Value})
+            Assert.Equal({4, 3}, {frm.vpb1.Value, frm.vpb2.Value})
         End Using
     End Sub
 
