@@ -22,7 +22,7 @@ Public Class ConfigurationTests
             Assert.Equal(-16192, frm.btnc2.BackColor.ToArgb())
             Assert.True(frm.btnc2.Visible)
             Assert.False(frm.btnc3.Visible)
-            Assert.Equal(16, frm.gbButtons.Controls.OfType(Of Button)().Count(Function(b) b.Name.StartsWith("btnGame")))
+            Assert.Equal(16, GameButtons(frm).Count())
         End Using
     End Sub
 

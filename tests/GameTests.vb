@@ -11,7 +11,7 @@ Public Class GameTests
     End Function
 
     Private Shared Function Tiles(frm As Form1) As List(Of Button)
-        Return frm.gbButtons.Controls.OfType(Of Button)().Where(Function(b) b.Name.StartsWith("btnGame") AndAlso b.Visible).ToList()
+        Return GameButtons(frm).Where(Function(b) b.Visible).ToList()
     End Function
 
     Private Shared Function Tile(frm As Form1, colour As Button, Optional number As String = Nothing) As Button

@@ -10,7 +10,7 @@ Public Class StartTests
         Dim shown As List(Of String)
         Using frm As New Form1()
             shown = Answering(AddressOf frm.Show, Press(DialogResult.No), Ok)
-            Assert.Equal(9, frm.gbButtons.Controls.OfType(Of Button)().Count(Function(b) b.Name.StartsWith("btnGame")))
+            Assert.Equal(9, GameButtons(frm).Count())
         End Using
         Assert.StartsWith("This is the first time", shown(0))
         Assert.StartsWith("By answering 'no'", shown(1))
@@ -25,7 +25,7 @@ Public Class StartTests
         Dim folder As String = NewStorageFolder()
         Using frm As Form1 = Started(folder)
             Assert.Equal(folder, glbStorageFolder)
-            Assert.Equal(9, frm.gbButtons.Controls.OfType(Of Button)().Count(Function(b) b.Name.StartsWith("btnGame")))
+            Assert.Equal(9, GameButtons(frm).Count())
         End Using
     End Sub
 

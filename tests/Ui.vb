@@ -54,6 +54,11 @@ Friend Module Ui
         Return frm
     End Function
 
+    ''' <summary>The game buttons that the grid holds, shown or not.</summary>
+    Friend Function GameButtons(frm As Form1) As IEnumerable(Of Button)
+        Return frm.gbButtons.Controls.OfType(Of Button)().Where(Function(b) b.Name.StartsWith("btnGame"))
+    End Function
+
     Friend Function SetupLine(folder As String) As String
         Return File.ReadAllText(Path.Combine(folder, "Data", "SAG2_Setup.txt"))
     End Function
