@@ -106,6 +106,7 @@ Public Class Form1
         ' Load pictures
         Get_Pictures()
         Update_Default_Settings()
+        If pb1.Image IsNot Nothing Then pb1.Image.Dispose()
         pb1.Image = Nothing
         SetupScreen()
         ' SetupScreen has already moved to the next picture. Resetting to 0 makes the first Start
@@ -228,12 +229,11 @@ Public Class Form1
         Next
 
         If chkUseColors.Checked = True Then
-            ' If there are enough tiles for a full cycle of colours, placing starts at colour 0.
-            ' Otherwise it starts at the colour the player needs next, so the few tiles left
-            ' include that colour.
+            ' Placing starts at the colour the player needs next, so the tiles left follow the
+            ' order in which they must be clicked.
             If intNumberOfColoredTiles >= intColorsToUse Then
-                ' Enough to loop colors 0 = ctrlArrButon.length
-                intNextColor = 0
+                ' Enough to loop colors
+                intNextColor = intClrCount
             Else
                 ' cant loop it, need to assign accordingly
                 intNextColor = intClrCount
@@ -382,11 +382,11 @@ Public Class Form1
             If btn.BackColor = ctrlArrButton(intClrCount).BackColor Then
                 Ctrl = ctrlArrBar(intClrCount)
                 Ctrl.Value += 1
-                ctrlArrRadio(intClrCount).Checked = True
                 intClrCount = intClrCount + 1
                 If intClrCount >= intColorsToUse Then
                     intClrCount = 0
                 End If
+                ctrlArrRadio(intClrCount).Checked = True
                 btn.Visible = False
                 btn.Text = ""
                 btn.BackColor = Color.WhiteSmoke
@@ -427,16 +427,16 @@ Public Class Form1
                         If intArray(intButtonIndex) = intLastColorNumberClicked(intClrCount) + 1 Then
                             Ctrl = ctrlArrBar(intClrCount)
                             Ctrl.Value += 1
-                            ctrlArrRadio(intClrCount).Checked = True
                             intLastColorNumberClicked(intClrCount) += 1
                             intClrCount = intClrCount + 1
                             If intClrCount >= intColorsToUse Then intClrCount = 0
+                            ctrlArrRadio(intClrCount).Checked = True
                             intLastColorNumberClicked(intClrCount) = intLastColorNumberClicked(intClrCount)
                             btn.Visible = False
                             btn.BackColor = Color.WhiteSmoke
                             btn.Text = ""
-                            txtlastnumber.Text = intLastColorNumberClicked(intClrCount)
-                            intLastNumber = intLastColorNumberClicked(intClrCount)
+                            txtlastnumber.Text = intArray(intButtonIndex)
+                            intLastNumber = intArray(intButtonIndex)
                             If intTotalButtons - intLastNumber = 4 Then
                                 ' reduce timer to half time to stop too much guessing 1st off
                                 tmr = tmrTooLong
@@ -540,6 +540,7 @@ Public Class Form1
             gbButtons.Visible = False
             pb1.Visible = False
             pb1.SendToBack()
+            If pb1.Image IsNot Nothing Then pb1.Image.Dispose()
             pb1.Image = Nothing
             pb1.SizeMode = PictureBoxSizeMode.Zoom
             Dim bmp As New Bitmap(strPictures(intCurrentPicture))
@@ -602,6 +603,7 @@ Public Class Form1
     Private Sub ConfigurationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ConfigurationToolStripMenuItem.Click
         ' The timer is stopped so the tiles are not reshuffled while the dialog is open.
         tmrTooLong.Enabled = False
+        If pb1.Image IsNot Nothing Then pb1.Image.Dispose()
         pb1.Image = Nothing
         Dim frmCode As New frmConfiguration()
         frmCode.ShowDialog()

@@ -73,7 +73,7 @@ Module GeneralModules
         ' do the same number of random shuffels as there exists numbers in the list
         For n As Integer = 0 To 51
             ' get a random number in the range 0 up to number of elements left in the list
-            Dim nElementIndex As Integer = oRnd.[Next](0, oLst.Count - 1)
+            Dim nElementIndex As Integer = oRnd.[Next](0, oLst.Count)
             ' get the value in the list corresponding to the random index
             Dim nElementValue As Integer = oLst(nElementIndex)
             ' add this value to the result list

@@ -34,6 +34,20 @@ Public Class frmConfiguration
 
         txtStorageFolder.Text = glbStorageFolder
 
+        Get_Pictures()
+        ' The list ends at the first empty entry.
+        For intLoop = 0 To 100
+
+            If strPictures(intLoop) = "" Then
+                Exit For
+            Else
+                ' Only the last path segment is shown, e.g. "C:\Pics\cat.jpg" shows as
+                ' "cat.jpg". Delete rebuilds the path from this name and the Pictures
+                ' folder.
+                dgv1.Rows.Add(IO.Path.GetFileName(strPictures(intLoop)))
+            End If
+        Next
+
         If System.IO.File.Exists(glbStorageFolder & "\Data\SAG2_Setup.txt") Then
 
             Dim reader As New System.IO.StreamReader(glbStorageFolder & "\Data\SAG2_Setup.txt")
@@ -52,20 +66,6 @@ Public Class frmConfiguration
                     MsgBox("Setup Screen File invalid format - file deleted")
                     System.IO.File.Delete(glbStorageFolder & "\Data\SAG2_Setup.txt")
                 Else
-
-                    Get_Pictures()
-                    ' The list ends at the first empty entry.
-                    For intLoop = 0 To 100
-
-                        If strPictures(intLoop) = "" Then
-                            Exit For
-                        Else
-                            ' Only the last path segment is shown, e.g. "C:\Pics\cat.jpg" shows as
-                            ' "cat.jpg". Delete rebuilds the path from this name and the Pictures
-                            ' folder.
-                            dgv1.Rows.Add(IO.Path.GetFileName(strPictures(intLoop)))
-                        End If
-                    Next
 
                     If strX(9) = "Y" Then
                         chkUseColorsOnly.Checked = True
@@ -437,7 +437,7 @@ Public Class frmConfiguration
 
 
             Try
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\Data\test.txt", False)
+                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
                 reader.Close()
 
             Catch ex As Exception

@@ -65,6 +65,13 @@ Public Class ConfigurationTests
         Dim folder As String = NewStorageFolder()
         Dim target As String = NewFolder()
         Using frm As Form1 = Started(folder)
+            ' A new folder given and then cancelled leaves the program running on the old one.
+            Answering(AddressOf frm.ConfigurationToolStripMenuItem.PerformClick, InConfiguration(
+                Sub(cfg)
+                    cfg.txtStorageFolder.Text = target
+                    cfg.btnCancel.PerformClick()
+                End Sub))
+            Assert.Equal(folder, GetSetting(Product, "Config", "Folder"))
             Answering(AddressOf frm.ConfigurationToolStripMenuItem.PerformClick, InConfiguration(
                 Sub(cfg)
                     cfg.txtStorageFolder.Text = target
