@@ -231,13 +231,7 @@ Public Class Form1
         If chkUseColors.Checked = True Then
             ' Placing starts at the colour the player needs next, so the tiles left follow the
             ' order in which they must be clicked.
-            If intNumberOfColoredTiles >= intColorsToUse Then
-                ' Enough to loop colors
-                intNextColor = intClrCount
-            Else
-                ' cant loop it, need to assign accordingly
-                intNextColor = intClrCount
-            End If
+            intNextColor = intClrCount
             Do While boolALLColorsDone = False
 
                 ' Rnd() is in [0, 1). Rounding up and subtracting 1 turns it into a 0-based grid
