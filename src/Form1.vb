@@ -363,8 +363,6 @@ Public Class Form1
 
         Dim btn As Button
         Dim intButtonIndex As Integer
-        Dim Ctrl As MyVerticalProgressBar
-        Dim tmr As Timer
 
         ' Clicks are ignored while the timer is stopped, both before Start and after the game is
         ' completed.
@@ -374,8 +372,7 @@ Public Class Form1
             ' different logic
             btn = sender
             If btn.BackColor = ctrlArrButton(intClrCount).BackColor Then
-                Ctrl = ctrlArrBar(intClrCount)
-                Ctrl.Value += 1
+                ctrlArrBar(intClrCount).Value += 1
                 intClrCount = intClrCount + 1
                 If intClrCount >= intColorsToUse Then
                     intClrCount = 0
@@ -389,8 +386,7 @@ Public Class Form1
                 ' txtSeconds again.
                 If intNumberOfColoredTiles - intButtonsClicked = 4 Then
                     ' reduce timer to half time to stop too much guessing 1st off
-                    tmr = tmrTooLong
-                    tmr.Interval = tmr.Interval / 2
+                    tmrTooLong.Interval = tmrTooLong.Interval / 2
                 End If
                 intButtonsClicked = intButtonsClicked + 1
                 ' The tick handler subtracts clicked tiles from intNumberOfColoredTiles and resets
@@ -413,19 +409,17 @@ Public Class Form1
             btn = sender
             If btn.Name.StartsWith("btnGame") Then
                 ' "btnGame12" becomes 12 through implicit string-to-Integer conversion.
-                intButtonIndex = (btn.Name.Replace("btnGame", ""))
+                intButtonIndex = btn.Name.Replace("btnGame", "")
                 If btn.BackColor = ctrlArrButton(intClrCount).BackColor Then
                     If intArray(intButtonIndex) <> 0 Then
                         ' Only the next number in that colour's sequence is accepted. If red 2 was
                         ' clicked last, only red 3 counts.
                         If intArray(intButtonIndex) = intLastColorNumberClicked(intClrCount) + 1 Then
-                            Ctrl = ctrlArrBar(intClrCount)
-                            Ctrl.Value += 1
+                            ctrlArrBar(intClrCount).Value += 1
                             intLastColorNumberClicked(intClrCount) += 1
                             intClrCount = intClrCount + 1
                             If intClrCount >= intColorsToUse Then intClrCount = 0
                             ctrlArrRadio(intClrCount).Checked = True
-                            intLastColorNumberClicked(intClrCount) = intLastColorNumberClicked(intClrCount)
                             btn.Visible = False
                             btn.BackColor = Color.WhiteSmoke
                             btn.Text = ""
@@ -433,8 +427,7 @@ Public Class Form1
                             intLastNumber = intArray(intButtonIndex)
                             If intTotalButtons - intLastNumber = 4 Then
                                 ' reduce timer to half time to stop too much guessing 1st off
-                                tmr = tmrTooLong
-                                tmr.Interval = tmr.Interval / 2
+                                tmrTooLong.Interval = tmrTooLong.Interval / 2
                             End If
                             intButtonsClicked = intButtonsClicked + 1
                             intTotalButtonsClicked += 1
@@ -693,37 +686,37 @@ Public Class Form1
                 btnc1.BackColor = clr
                 strBackColor(0) = btnc1.Tag
                 clrBackColor(0) = clr
-                vpb1.ForeColor = (clr)
+                vpb1.ForeColor = clr
                 btnc2.Tag = cSplit(3)
                 clr = Color.FromArgb(btnc2.Tag)
                 btnc2.BackColor = clr
                 strBackColor(1) = btnc2.Tag
                 clrBackColor(1) = clr
-                vpb2.ForeColor = (clr)
+                vpb2.ForeColor = clr
                 btnc3.Tag = cSplit(4)
                 clr = Color.FromArgb(btnc3.Tag)
                 btnc3.BackColor = clr
                 strBackColor(2) = btnc3.Tag
                 clrBackColor(2) = clr
-                vpb3.ForeColor = (clr)
+                vpb3.ForeColor = clr
                 btnc4.Tag = cSplit(5)
                 clr = Color.FromArgb(btnc4.Tag)
                 btnc4.BackColor = clr
                 strBackColor(3) = btnc4.Tag
                 clrBackColor(3) = clr
-                vpb4.ForeColor = (clr)
+                vpb4.ForeColor = clr
                 btnc5.Tag = cSplit(6)
                 clr = Color.FromArgb(btnc5.Tag)
                 btnc5.BackColor = clr
                 strBackColor(4) = btnc5.Tag
                 clrBackColor(4) = clr
-                vpb5.ForeColor = (clr)
+                vpb5.ForeColor = clr
                 btnc6.Tag = cSplit(7)
                 clr = Color.FromArgb(btnc6.Tag)
                 btnc6.BackColor = clr
                 strBackColor(5) = btnc6.Tag
                 clrBackColor(5) = clr
-                vpb6.ForeColor = (clr)
+                vpb6.ForeColor = clr
                 ' NumericUpDown throws if the value is outside 1 to 25.
                 nudSquares.Value = cSplit(0)
                 intColorSquares = cSplit(10)
