@@ -1,6 +1,6 @@
 Public Class frmConfiguration
     Private Sub frmConfiguration_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim strX() As String
+        Dim strFields() As String
         Dim intLoop As Integer = 0
         Dim intBackColor As Integer
 
@@ -53,21 +53,21 @@ Public Class frmConfiguration
             Dim reader As New System.IO.StreamReader(glbStorageFolder & "\Data\SAG2_Setup.txt")
             ' Only the first line of the file is read. An empty file gives Nothing and the
             ' defaults stay.
-            Dim Q = reader.ReadLine()
+            Dim strLine = reader.ReadLine()
             reader.Close()
 
-            If Not Q Is Nothing Then
-                strX = Split(Q, ",")
+            If Not strLine Is Nothing Then
+                strFields = Split(strLine, ",")
 
                 ' The setup file is one line of 12 comma-separated fields, in the order written by
                 ' btnOK_Click. Any other count deletes the file and leaves the designer defaults
                 ' in place.
-                If strX.Length <> 12 Then
+                If strFields.Length <> 12 Then
                     MsgBox("Setup Screen File invalid format - file deleted")
                     System.IO.File.Delete(glbStorageFolder & "\Data\SAG2_Setup.txt")
                 Else
 
-                    If strX(9) = "Y" Then
+                    If strFields(9) = "Y" Then
                         chkUseColorsOnly.Checked = True
                         chkUseNumbers.Checked = False
                     Else
@@ -75,37 +75,37 @@ Public Class frmConfiguration
                         chkUseNumbers.Checked = True
                     End If
 
-                    ' Setting this raises ValueChanged, which shows only the first strX(1) color
-                    ' buttons.
-                    nudColorsToUse.Value = strX(1)
-                    btnUseColor1.Tag = strX(2)
+                    ' Setting this raises ValueChanged, which shows only the first strFields(1)
+                    ' color buttons.
+                    nudColorsToUse.Value = strFields(1)
+                    btnUseColor1.Tag = strFields(2)
                     ' The tag now holds the ARGB value as text from the file, and it is converted
                     ' when passed to FromArgb.
                     Dim clrX As Color = System.Drawing.Color.FromArgb(btnUseColor1.Tag)
                     btnUseColor1.BackColor = clrX
                     strBackColor(0) = btnUseColor1.Tag
                     clrBackColor(0) = clrX
-                    btnUseColor2.Tag = strX(3)
+                    btnUseColor2.Tag = strFields(3)
                     clrX = System.Drawing.Color.FromArgb(btnUseColor2.Tag)
                     btnUseColor2.BackColor = clrX
                     strBackColor(1) = btnUseColor2.Tag
                     clrBackColor(1) = clrX
-                    btnUseColor3.Tag = strX(4)
+                    btnUseColor3.Tag = strFields(4)
                     clrX = System.Drawing.Color.FromArgb(btnUseColor3.Tag)
                     btnUseColor3.BackColor = clrX
                     strBackColor(2) = btnUseColor3.Tag
                     clrBackColor(2) = clrX
-                    btnUseColor4.Tag = strX(5)
+                    btnUseColor4.Tag = strFields(5)
                     clrX = System.Drawing.Color.FromArgb(btnUseColor4.Tag)
                     btnUseColor4.BackColor = clrX
                     strBackColor(3) = btnUseColor4.Tag
                     clrBackColor(3) = clrX
-                    btnUseColor5.Tag = strX(6)
+                    btnUseColor5.Tag = strFields(6)
                     clrX = System.Drawing.Color.FromArgb(btnUseColor5.Tag)
                     btnUseColor5.BackColor = clrX
                     strBackColor(4) = btnUseColor5.Tag
                     clrBackColor(4) = clrX
-                    btnUseColor6.Tag = strX(7)
+                    btnUseColor6.Tag = strFields(7)
                     clrX = System.Drawing.Color.FromArgb(btnUseColor6.Tag)
                     btnUseColor6.BackColor = clrX
                     strBackColor(5) = btnUseColor6.Tag
@@ -114,10 +114,10 @@ Public Class frmConfiguration
                     ' NumericUpDown throws if a value lies outside its Minimum and Maximum, so
                     ' stored values must stay in range: squares 1-8, colored squares 1-64, seconds
                     ' 1-30, colors 1-6.
-                    nudSquares.Value = strX(0)
-                    nudColorSquares.Value = strX(10)
-                    nudSeconds.Value = strX(8)
-                    If strX(11) = "Y" Then
+                    nudSquares.Value = strFields(0)
+                    nudColorSquares.Value = strFields(10)
+                    nudSeconds.Value = strFields(8)
+                    If strFields(11) = "Y" Then
                         blnLogResults = True
                     Else
                         blnLogResults = False
@@ -126,7 +126,7 @@ Public Class frmConfiguration
                     clrX = Nothing
                 End If
 
-                strX = Nothing
+                strFields = Nothing
             End If
         End If
         MakeControlButtonsVisible()
@@ -150,8 +150,8 @@ Public Class frmConfiguration
         If System.IO.Directory.Exists(txtStorageFolder.Text) = False Then
             MsgBox("File storage folder must exist. Folder " & txtStorageFolder.Text & " does not exist")
             Try
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\Data\test.txt", False)
-                reader.Close()
+                Dim writer As New System.IO.StreamWriter(txtStorageFolder.Text & "\Data\test.txt", False)
+                writer.Close()
 
             Catch ex As Exception
                 MsgBox("Nominated storage folder does not have write permissions." & vbCrLf & "Select another folder or correct by changing the permissions")
@@ -186,8 +186,8 @@ Public Class frmConfiguration
             ' The write probe creates test.txt at the folder root, so a new folder passes before
             ' its Data and Pictures subfolders are created below.
             Try
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
-                reader.Close()
+                Dim writer As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
+                writer.Close()
 
             Catch ex As Exception
                 MsgBox("Nominated storage folder does not have write permissions." & vbCrLf & "Select another folder or correct by changing the permissions")
@@ -244,13 +244,13 @@ Public Class frmConfiguration
         Try
             ' A failure here only shows a message. The form still closes and the previous setup
             ' file, if any, is kept.
-            Dim reader As New System.IO.StreamWriter(glbStorageFolder & "\Data\SAG2_Setup.txt")
+            Dim writer As New System.IO.StreamWriter(glbStorageFolder & "\Data\SAG2_Setup.txt")
             ' Field order must match the indexes read in the Load handler: 0 squares across, 1
             ' colors to use, 2-7 the six ARGB colors, 8 seconds, 9 colors-only Y/N, 10 colored
             ' squares, 11 record results Y/N.
-            reader.Write(nudSquares.Value & "," & nudColorsToUse.Value & "," & btnUseColor1.Tag & "," & btnUseColor2.Tag & "," & btnUseColor3.Tag & "," & btnUseColor4.Tag & "," & btnUseColor5.Tag & "," & btnUseColor6.Tag & "," & nudSeconds.Value & "," & strY & "," & nudColorSquares.Value & "," & strZ)
-            reader.Flush()
-            reader.Close()
+            writer.Write(nudSquares.Value & "," & nudColorsToUse.Value & "," & btnUseColor1.Tag & "," & btnUseColor2.Tag & "," & btnUseColor3.Tag & "," & btnUseColor4.Tag & "," & btnUseColor5.Tag & "," & btnUseColor6.Tag & "," & nudSeconds.Value & "," & strY & "," & nudColorSquares.Value & "," & strZ)
+            writer.Flush()
+            writer.Close()
 
             SaveSetting(DecodeProductCode(glbProductCode), "Config", "Folder", glbStorageFolder)
         Catch ex As Exception
@@ -269,9 +269,9 @@ Public Class frmConfiguration
             ofd1.Filter = "Pictures (.jpg)|*.jpg"
             ofd1.FileName = ""
             ofd1.InitialDirectory = glbStorageFolder & "\Pictures"
-            Dim R As DialogResult = ofd1.ShowDialog
+            Dim dlgResult As DialogResult = ofd1.ShowDialog
 
-            If R = DialogResult.OK Then
+            If dlgResult = DialogResult.OK Then
                 strFile = IO.Path.GetFileName(ofd1.FileName)
                 ' Duplicates are judged by file name only. A file with the same name from another
                 ' folder is refused.
@@ -400,17 +400,17 @@ Public Class frmConfiguration
 
     End Sub
     Private Sub btnLookup_Click(sender As Object, e As EventArgs) Handles btnLookup.Click
-        Dim X As DialogResult
+        Dim dlgResult As DialogResult
 
-        X = FBD1.ShowDialog
+        dlgResult = FBD1.ShowDialog
 
-        If X <> DialogResult.Cancel Then
+        If dlgResult <> DialogResult.Cancel Then
             txtStorageFolder.Text = FBD1.SelectedPath
             Try
                 ' This probe writes at the folder root, so it does not need a Data subfolder to
                 ' exist.
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
-                reader.Close()
+                Dim writer As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
+                writer.Close()
 
             Catch ex As Exception
                 MsgBox("This folder does not have write permissions. Select another")
@@ -437,8 +437,8 @@ Public Class frmConfiguration
 
 
             Try
-                Dim reader As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
-                reader.Close()
+                Dim writer As New System.IO.StreamWriter(txtStorageFolder.Text & "\test.txt", False)
+                writer.Close()
 
             Catch ex As Exception
                 MsgBox("Nominated storage folder does not have write permissions." & vbCrLf & "Select another folder or correct by changing the permissions")
