@@ -100,7 +100,7 @@ Module GeneralModules
                 System.IO.Directory.CreateDirectory(strPictureFolder)
             End If
 
-            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(glbStorageFolder & "\Pictures")
+            Dim di As IO.DirectoryInfo = New IO.DirectoryInfo(strPictureFolder)
             Dim fi As IO.FileInfo() = di.GetFiles("*.jpg", IO.SearchOption.TopDirectoryOnly)
             ' Every slot is blanked so names from an earlier load don't survive a shorter list.
             For intC = 0 To 100

@@ -5,8 +5,8 @@ Public Class frmResults
 
         Dim strArr() As String
 
-        Dim topTime As Double = 0
-        Dim dblTime As String = ""
+        Dim dblTimeTaken As Double = 0
+        Dim strTimeTaken As String = ""
 
         'Sets screen variable:
         Dim scrType As String 'Numbers or colors
@@ -41,14 +41,14 @@ Public Class frmResults
 
 
                             Try
-                                topTime = CDbl(strArr(2))
+                                dblTimeTaken = CDbl(strArr(2))
                             Catch ex As Exception
                                 ' An unreadable time is listed as 0 rather than dropping the row.
-                                topTime = 0
+                                dblTimeTaken = 0
                             End Try
 
                             ' For example, 12.5 is shown as "12.500000".
-                            dblTime = Format(topTime, "#######0.000000")
+                            strTimeTaken = Format(dblTimeTaken, "#######0.000000")
                             If strArr(3) = "Y" Then
                                 scrType = "Colors Only"
                             Else
@@ -63,7 +63,7 @@ Public Class frmResults
                                 scrColored = ""
                             End If
                             scrTime = strArr(6)
-                            Me.dgv1.Rows.Add(strArr(0), strArr(1), dblTime, scrType, scrBoards, scrColored, scrTime)
+                            Me.dgv1.Rows.Add(strArr(0), strArr(1), strTimeTaken, scrType, scrBoards, scrColored, scrTime)
 
 
                             inputLine = fileReader.ReadLine
